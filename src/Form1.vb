@@ -64,7 +64,7 @@ Public Class Form1
         Dim n As TreeNode = tvwRoadmap.SelectedNode
         Dim nPos As Integer = n.Index + 1
 
-        If nPos >= 0 Then
+        If n.NextNode IsNot Nothing Then
             Dim coll As TreeNodeCollection
             If n.Parent Is Nothing Then
                 coll = tvwRoadmap.Nodes
@@ -98,6 +98,7 @@ Public Class Form1
 
     Private Sub btnLoadXML_Click(sender As Object, e As EventArgs) Handles btnLoadXML.Click
         tvwRoadmap.Nodes.Clear()
+        tvwRoadmap.SelectedNode = Nothing
         OpenFileDialog1.DefaultExt = "XML"
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim FileName As String = OpenFileDialog1.FileName
@@ -206,6 +207,7 @@ Public Class Form1
 
     Private Sub BtnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
         tvwRoadmap.Nodes.Clear()
+        tvwRoadmap.SelectedNode = Nothing
         tvwRoadmap.Refresh()
     End Sub
 

@@ -81,20 +81,28 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub NodeDownMovesOnePlaceDown()
+    Public Sub NodeDownMovesOnePlaceDownAndStopsAtTheLast()
         Dim f = OpenWithRoots()
         Dim b = Tree(f).Nodes(1)
         Tree(f).SelectedNode = b
         Click(f, "btnNodeDown")
         Assert.Equal("A,C,B", Shape(Tree(f).Nodes))
         Assert.Same(b, Tree(f).SelectedNode)
+        Click(f, "btnNodeDown")
+        Assert.Equal("A,C,B", Shape(Tree(f).Nodes))
+        Assert.Same(b, Tree(f).SelectedNode)
     End Sub
 
     <Fact>
-    Public Sub ClearModelEmptiesTheTree()
+    Public Sub ClearModelEmptiesTheTreeAndTheNextNodeIsARoot()
         Dim f = OpenWithRoots()
+        Tree(f).SelectedNode = Tree(f).Nodes(0)
+        Add(f, "D")
+        Tree(f).SelectedNode = Tree(f).Nodes(0).Nodes(0)
         Click(f, "btnClear")
         Assert.Equal(0, Tree(f).Nodes.Count)
+        Add(f, "Fresh")
+        Assert.Equal("Fresh", Shape(Tree(f).Nodes))
     End Sub
 
     <Fact>
