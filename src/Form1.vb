@@ -36,11 +36,12 @@ Public Class Form1
     End Sub
 
     Private Sub btnDeleteNode_Click(sender As Object, e As EventArgs) Handles btnDeleteNode.Click
-        tvwRoadmap.SelectedNode.Remove()
+        If tvwRoadmap.SelectedNode IsNot Nothing Then tvwRoadmap.SelectedNode.Remove()
     End Sub
 
     Private Sub BtnNodeUp_Click(sender As Object, e As EventArgs) Handles btnNodeUp.Click
         Dim n As TreeNode = tvwRoadmap.SelectedNode
+        If n Is Nothing Then Exit Sub
         Dim nPos As Integer = n.Index - 1
 
         If nPos >= 0 Then
@@ -62,6 +63,7 @@ Public Class Form1
 
     Private Sub BtnNodeDown_Click(sender As Object, e As EventArgs) Handles btnNodeDown.Click
         Dim n As TreeNode = tvwRoadmap.SelectedNode
+        If n Is Nothing Then Exit Sub
         Dim nPos As Integer = n.Index + 1
 
         If n.NextNode IsNot Nothing Then
@@ -90,17 +92,20 @@ Public Class Form1
             Dim FileName As String = SaveFileDialog1.FileName
             ' CreateList only appends, so the list is emptied first.
             GlobeNodes.Clear()
-            ' Nodes(0) needs at least one node in the tree.
-            CreateList(tvwRoadmap.Nodes(0), FileName)
+            ' Every root is written in turn; an empty tree writes an empty list.
+            For Each root As TreeNode In tvwRoadmap.Nodes
+                CreateList(root, FileName)
+            Next
+            SaveNodes(FileName)
         End If
 
     End Sub
 
     Private Sub btnLoadXML_Click(sender As Object, e As EventArgs) Handles btnLoadXML.Click
-        tvwRoadmap.Nodes.Clear()
-        tvwRoadmap.SelectedNode = Nothing
         OpenFileDialog1.DefaultExt = "XML"
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            tvwRoadmap.Nodes.Clear()
+            tvwRoadmap.SelectedNode = Nothing
             Dim FileName As String = OpenFileDialog1.FileName
             GlobeNodes.Clear()
             LoadNodes(tvwRoadmap, FileName)
@@ -133,12 +138,12 @@ Public Class Form1
 
     Public Sub LoadNodes(ByVal TV As TreeView, ByVal fName As String)
         tvwRoadmap.Nodes.Clear()
-        Dim fs As System.IO.FileStream = System.IO.File.Open(fName, IO.FileMode.Open)
-        Dim b As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-        ' The binder must be set before Deserialize so the type check covers the whole file.
-        b.Binder = New NodeBinder()
-        GlobeNodes = CType(b.Deserialize(fs), ArrayList)
-        fs.Close()
+        Using fs As System.IO.FileStream = System.IO.File.Open(fName, IO.FileMode.Open)
+            Dim b As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+            ' The binder must be set before Deserialize so the type check covers the whole file.
+            b.Binder = New NodeBinder()
+            GlobeNodes = CType(b.Deserialize(fs), ArrayList)
+        End Using
         showNodes(TV)
     End Sub
     ''' <summary>
@@ -155,7 +160,7 @@ Public Class Form1
             o = GlobeNodes(i)
             Dim n As sNode = CType(o, sNode)
             If n.level = lvl Then
-                If t Is Nothing Then
+                If t Is Nothing OrElse t.Parent Is Nothing Then
                     t = TV.Nodes.Add(n.node.ToString())
                 Else
                     t = t.Parent.Nodes.Add(n.node.ToString())
@@ -168,7 +173,7 @@ Public Class Form1
                     t = t.Parent
                     lvl = lvl - 1
                 Loop
-                t = t.Nodes.Add(n.node.ToString())
+                t = If(t Is Nothing, TV.Nodes, t.Nodes).Add(n.node.ToString())
                 lvl = n.level
             End If
             TV.ExpandAll()

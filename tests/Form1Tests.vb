@@ -23,6 +23,27 @@ Public Class Form1Tests
         Click(f, "btnAddNode")
     End Sub
 
+    ' A path in a new, empty folder: Mono's file dialog can hang on Save or Cancel while it still
+    ' previews the files of a full folder.
+    Private Shared Function NewFile() As String
+        Return IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName, "roadmap.xml")
+    End Function
+
+    ' Answers the next file dialog that f shows with file, by its Save/Open button or, unless ok, Cancel.
+    Private Shared Sub Answer(f As Form, dialog As String, file As String, ok As Boolean)
+        Dim d = CType(f.GetType().GetProperty(dialog, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), FileDialog)
+        d.InitialDirectory = IO.Path.GetDirectoryName(file)
+        d.FileName = file
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim o = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                               If o Is Nothing Then Return
+                               t.Stop()
+                               CType(If(ok, o.AcceptButton, o.CancelButton), Button).PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
     ' The tree as text: A{B{D},C} is A with children B (child D) and C.
     Private Shared Function Shape(nodes As TreeNodeCollection) As String
         Return String.Join(",", nodes.Cast(Of TreeNode)().Select(
@@ -62,6 +83,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub DeleteNodeRemovesTheSelectedNodeWithItsChildren()
         Dim f = OpenWithRoots()
+        Click(f, "btnDeleteNode")
+        Assert.Equal("A,B,C", Shape(Tree(f).Nodes))
         Tree(f).SelectedNode = Tree(f).Nodes(0)
         Add(f, "D")
         Click(f, "btnDeleteNode")
@@ -71,6 +94,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub NodeUpMovesOnePlaceUpAndStopsAtTheFirst()
         Dim f = OpenWithRoots()
+        Click(f, "btnNodeUp")
+        Assert.Equal("A,B,C", Shape(Tree(f).Nodes))
         Dim b = Tree(f).Nodes(1)
         Tree(f).SelectedNode = b
         Click(f, "btnNodeUp")
@@ -83,6 +108,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub NodeDownMovesOnePlaceDownAndStopsAtTheLast()
         Dim f = OpenWithRoots()
+        Click(f, "btnNodeDown")
+        Assert.Equal("A,B,C", Shape(Tree(f).Nodes))
         Dim b = Tree(f).Nodes(1)
         Tree(f).SelectedNode = b
         Click(f, "btnNodeDown")
@@ -115,12 +142,34 @@ Public Class Form1Tests
         Add(f, "C")
         Tree(f).SelectedNode = a.Nodes(0)
         Add(f, "D")
-        Dim file = IO.Path.GetTempFileName()
-        f.CreateList(Tree(f).Nodes(0), file)
+        Tree(f).SelectedNode = Nothing
+        Add(f, "E")
+        Add(f, "F")
+        Dim file = NewFile()
+        Answer(f, "SaveFileDialog1", file, True)
+        Click(f, "btnWriteXML")
 
         Dim g = Open()
-        g.LoadNodes(Tree(g), file)
-        Assert.Equal("A{B{D},C}", Shape(Tree(g).Nodes))
+        Add(g, "Old")
+        Answer(g, "OpenFileDialog1", file, False)
+        Click(g, "btnLoadXML")
+        Assert.Equal("Old", Shape(Tree(g).Nodes))
+        Answer(g, "OpenFileDialog1", file, True)
+        Click(g, "btnLoadXML")
+        Assert.Equal("A{B{D},C},E,F", Shape(Tree(g).Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyTreeIsWrittenAndLoadsBackEmpty()
+        Dim file = NewFile()
+        Dim f = Open()
+        Answer(f, "SaveFileDialog1", file, True)
+        Click(f, "btnWriteXML")
+
+        Dim g = OpenWithRoots()
+        Answer(g, "OpenFileDialog1", file, True)
+        Click(g, "btnLoadXML")
+        Assert.Equal(0, Tree(g).Nodes.Count)
     End Sub
 
     <Fact>
@@ -149,6 +198,8 @@ Public Class Form1Tests
     Public Sub ExitClosesTheWindow()
         Dim f = Open()
         Click(f, "btnExit")
+        ' Takes the quit message that Exit posts, which would end the next test's dialog.
+        Application.DoEvents()
         Assert.DoesNotContain(f, Application.OpenForms.Cast(Of Form)())
     End Sub
 End Class
