@@ -1,6 +1,6 @@
 Public Class Form1
     Dim GlobeNodes As New ArrayList
-    Private iCount As Integer
+    Private iLevel As Integer
 
     <Serializable()>
     Structure sNode
@@ -121,17 +121,16 @@ Public Class Form1
         Dim n As New sNode
         Application.DoEvents()
         Dim tn As TreeNode
-        n.level = iCount
+        n.level = iLevel
         n.node = node.Text
         GlobeNodes.Add(n)
         If node.Nodes.Count > 0 Then
-            ' iCount is the current depth. It is raised before the children and lowered after
-            ' them, so it ends where it started.
-            iCount = iCount + 1
+            ' iLevel is raised before the children and lowered after them, so it ends where it started.
+            iLevel = iLevel + 1
             For Each tn In node.Nodes
                 CreateList(tn, fName)
             Next
-            iCount = iCount - 1
+            iLevel = iLevel - 1
         End If
         SaveNodes(fName)
     End Sub
