@@ -152,27 +152,25 @@ Public Class Form1
     ''' child is added.
     ''' </summary>
     Public Sub showNodes(ByVal TV As TreeView)
-        Dim o As Object
         Dim t As TreeNode = Nothing
         Dim lvl As Integer = 0
         For i As Integer = 0 To GlobeNodes.Count - 1
-            o = GlobeNodes(i)
-            Dim n As sNode = CType(o, sNode)
+            Dim n As sNode = CType(GlobeNodes(i), sNode)
             If n.level = lvl Then
                 If t Is Nothing OrElse t.Parent Is Nothing Then
-                    t = TV.Nodes.Add(n.node.ToString())
+                    t = TV.Nodes.Add(n.node)
                 Else
-                    t = t.Parent.Nodes.Add(n.node.ToString())
+                    t = t.Parent.Nodes.Add(n.node)
                 End If
             ElseIf n.level > lvl Then
-                t = t.Nodes.Add(n.node.ToString())
+                t = t.Nodes.Add(n.node)
                 lvl = n.level
             Else
                 Do While n.level <= lvl
                     t = t.Parent
                     lvl = lvl - 1
                 Loop
-                t = If(t Is Nothing, TV.Nodes, t.Nodes).Add(n.node.ToString())
+                t = If(t Is Nothing, TV.Nodes, t.Nodes).Add(n.node)
                 lvl = n.level
             End If
             TV.ExpandAll()
