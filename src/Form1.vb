@@ -202,7 +202,7 @@ Public Class Form1
     Private Sub tbxInput_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbxInput.KeyPress
 
         ' Marking Enter as handled keeps it out of the text box; the node is added in KeyUp.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
         End If
     End Sub
